@@ -117,6 +117,7 @@ Partial Class FundTransferV1
         Try
             'From account as of now allowed types of account
             If CDbl(uxEntryModeHidden.Value) = eEntryMode.Entry Then
+                If Not validation() Then Exit Sub
                 If (Int32.Parse(uxAccountTypeCodeHidden.Value) <> 1352) AndAlso (Int32.Parse(uxAccountTypeCodeHidden.Value) <> 1353) Then
                     Throw New ApplicationException("Invalid type of account (From Account).")
                 End If

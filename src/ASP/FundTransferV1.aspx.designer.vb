@@ -851,6 +851,8 @@ Public Class fundtransferv1_aspx
         target.MasterPageFile = "~/HelpDesk.master"
         target.Title = "Untitled Page"
         target.Theme = "bank_theme1"
+        'Mono validates every grid row's radio button, posted or not, and each row's radio is a group of its own
+        target.EnableEventValidation = False
         InitializeCulture()
         AddContentTemplate("CPH_HelpDesk", New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf BuildContent)))
         Dim parser As IParserAccessor = target

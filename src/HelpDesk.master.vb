@@ -1,0 +1,3 @@
+Partial Public Class HelpDesk
+    Inherits System.Web.UI.MasterPage
+End Class
