@@ -14,8 +14,7 @@ Namespace MelleLio.WsHelpDesk.Proxy
 
         ' The matching account's row, with its branch's name as Name.
         Private Function AccountDetails(ByVal match As Func(Of DataRow, Boolean)) As DataSet
-            Dim details As DataSet = Use(Function(data) Found(data.Tables("Account"), match,
-                                                              "AccountId", "FullAccountNumber", "AccountTypeCode", "AccountType", "ClientName", "BranchName", "Balance"))
+            Dim details As DataSet = Use(Function(data) Found(data.Tables("Account"), match, "FullAccountNumber", "AccountTypeCode", "ClientName", "BranchName"))
             details.Tables(0).Columns("BranchName").ColumnName = "Name"
             Return details
         End Function
