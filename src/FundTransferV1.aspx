@@ -21,11 +21,14 @@ Theme="bank_theme1" Title="Untitled Page" %>
             {  if(radioButtons[x].id.indexOf(gridViewCtlId) != -1)
                 {
                 k=k+1;
+                radioButtons[x].checked = radioButtons[x] == source;
                 if (radioButtons[x].checked)
                     { document.getElementById('<%=uxlblCreditAccountNo.ClientID%>').innerHTML = gv.rows[k].cells[1].innerHTML + " " + gv.rows[k].cells[2].innerHTML;
               
+                    }
                 }
             }
+        }
         }
  
 
@@ -33,20 +36,19 @@ Theme="bank_theme1" Title="Untitled Page" %>
      function checkvalidation ()
      {
        
-         if (document.getElementById('<%=uxamount.ClientID%>').value ="")
+         if (document.getElementById('<%=uxamount.ClientID%>').value =="")
          {
              alert("Please Enter the Account");
              return  false ;
          }
         
-     }
 
 //         if (document.getElementById('<%=uxRemarks.ClientID%>').value ="")
 //         {
 //            alert("Please Enter the Remarks");
 //            return false
 //         }
-         if (document.getElementById('<%=uxAccNumberFordisplay.ClientID%>').value ="")
+         if (document.getElementById('<%=uxAccNumberFordisplay.ClientID%>').value =="")
          {
             alert("Please Enter the Account No For Transfer Amount");
             return  false ;
@@ -86,6 +88,23 @@ Theme="bank_theme1" Title="Untitled Page" %>
  
          }
     
+     }
+
+     function CompareAmount()
+     {
+          var gridView = document.getElementById('<%=uxCreditAccountGrid.ClientID%>');
+          var amount = parseFloat(document.getElementById('<%=uxamount.ClientID%>').value);
+          var radio = gridView.getElementsByTagName("input");
+          var k = 0;
+          for (var i = 0; i < radio.length; i++) {
+              if (radio[i].type == 'radio') {
+                  k = k + 1;
+                  if (radio[i].checked && amount > parseFloat(gridView.rows[k].cells[4].innerHTML)) {
+                      alert("Insufficient balance of Account number: " + gridView.rows[k].cells[1].innerHTML);
+                      return false;
+                  }
+              }
+          }
      }
     </script>
     <div class="ContainerDiv"  align="left" >
@@ -150,7 +169,7 @@ Theme="bank_theme1" Title="Untitled Page" %>
                                     </td>
                                     <td>
                                         <asp:TextBox ID="uxamount" runat="server" CssClass="input" onKeyPress="return MaskMoney(event);"
-                                             AutoPostBack="false" OnChange="&quot;CompareAmount();"></asp:TextBox> 
+                                             AutoPostBack="false" OnChange="CompareAmount();"></asp:TextBox> 
                                                         <asp:RequiredFieldValidator ID="uxreqamount" runat="server" ControlToValidate="uxamount"
                                             Display="Dynamic" ErrorMessage="Enter the Amount." />
                                     </td>

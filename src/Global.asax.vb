@@ -14,6 +14,6 @@ Public Class Global_asax
         Dim accounts As DataSet = auth.GetHdAccountsAndMenus(SessionHelper.User.UserId, Session("ParentLoginId"))
         auth.Close()
         Session("HelpDesk_AccountList") = accounts
-        SessionHelper.SelectedAccountOrgElementId = accounts.Tables("Account").Rows(0)("OrgElementId")
+        If accounts.Tables("Account").Rows.Count > 0 Then SessionHelper.SelectedAccountOrgElementId = accounts.Tables("Account").Rows(0)("OrgElementId")
     End Sub
 End Class

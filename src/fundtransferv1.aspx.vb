@@ -88,7 +88,7 @@ Partial Class FundTransferV1
                 'Ignore the elements in the ignore list else they will get repeated & XML parsing error will raise
                 If ignoreList.Contains(Request.ServerVariables.AllKeys(iList)) Then Continue For
 
-                If Not String.IsNullOrEmpty(Request.ServerVariables(iList)) AndAlso Not String.IsNullOrEmpty(Request.ServerVariables(iList)) Then LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", Request.ServerVariables.AllKeys(iList), Request.ServerVariables(iList))
+                If Not String.IsNullOrEmpty(Request.ServerVariables(iList)) AndAlso Not String.IsNullOrEmpty(Request.ServerVariables(iList)) Then LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", Request.ServerVariables.AllKeys(iList), System.Security.SecurityElement.Escape(Request.ServerVariables(iList)))
             Next
 
             'Clear the object reference to ignorelist
@@ -101,12 +101,16 @@ Partial Class FundTransferV1
             Dim dst As New DataSet
             Dim auth As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
 
-            dst = auth.AuthenticateTranPwd(UserName.Trim, Pwd.Trim, Session.SessionID, LoginInfoXmlElement.ToString, 1)
+            Try
+                dst = auth.AuthenticateTranPwd(UserName.Trim, Pwd.Trim, Session.SessionID, LoginInfoXmlElement.ToString, 1)
+            Finally
+                auth.Close()
+            End Try
             If dst.Tables(0).Rows.Count > 0 Then
                 FailureAttemptCount = 1
             End If
         Catch ex As Exception
-            FailureAttemptCount = 0
+            Throw
         End Try
         Return FailureAttemptCount
     End Function
@@ -180,14 +184,20 @@ Partial Class FundTransferV1
         Dim dtCreditAccountNumber As Data.DataSet
         Dim dvAccountList As Data.DataView
 
-        dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
+        Try
+            dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
+        Finally
+            authclient.Close()
+        End Try
         uxCreditAccountGrid.DataSource = dtCreditAccountNumber.Tables("Account")
         uxCreditAccountGrid.DataBind()
 
         Dim check As System.Web.UI.WebControls.RadioButton
-        check = CType(uxCreditAccountGrid.Rows(0).Cells(0).FindControl("uxCrselectrdo"), RadioButton)
-        check.Checked = True
-        uxlblCreditAccountNo.Text = dtCreditAccountNumber.Tables("Account").Rows(0)(2).ToString()
+        If uxCreditAccountGrid.Rows.Count > 0 Then
+            check = CType(uxCreditAccountGrid.Rows(0).Cells(0).FindControl("uxCrselectrdo"), RadioButton)
+            check.Checked = True
+            uxlblCreditAccountNo.Text = dtCreditAccountNumber.Tables("Account").Rows(0)(2).ToString()
+        End If
         Dim a_type As Data.DataSet = Session("HelpDesk_AccountList")
 
         dvAccountList = New Data.DataView(a_type.Tables("Account"))
@@ -206,8 +216,11 @@ Partial Class FundTransferV1
                     Dim hidgridaccountId As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("hidgridaccountId"), HiddenField)
                     mem_adc = New MelleLio.WsHelpDesk.Proxy.ClientClient
                     ds = New Data.DataSet
-                    ds = mem_adc.GetAccountDetails(SelectedAccountOrgElementId, hidgridaccountId.Value)
-                    mem_adc.Close()
+                    Try
+                        ds = mem_adc.GetAccountDetails(SelectedAccountOrgElementId, hidgridaccountId.Value)
+                    Finally
+                        mem_adc.Close()
+                    End Try
                     Dim acctype As Integer = ds.Tables(0).Rows(0)("AccountTypeCode").ToString()
                     If (acctype = 75) Then
                         Show("You cannot perform fund transfer for Fixed Desposit type account.")
@@ -272,7 +285,11 @@ Partial Class FundTransferV1
         uxCreditAccountGrid.PageIndex = e.NewPageIndex
         Dim authclient As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
         Dim dtCreditAccountNumber As Data.DataSet
-        dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
+        Try
+            dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
+        Finally
+            authclient.Close()
+        End Try
         uxCreditAccountGrid.DataSource = dtCreditAccountNumber.Tables("Account")
         uxCreditAccountGrid.DataBind()
 

@@ -228,7 +228,7 @@ Public Class fundtransferv1_aspx
         textBox.CssClass = "input"
         DirectCast(textBox, IAttributeAccessor).SetAttribute("onKeyPress", "return MaskMoney(event);")
         textBox.AutoPostBack = False
-        DirectCast(textBox, IAttributeAccessor).SetAttribute("OnChange", """CompareAmount();")
+        DirectCast(textBox, IAttributeAccessor).SetAttribute("OnChange", "CompareAmount();")
         Return textBox
     End Function
 
@@ -761,12 +761,13 @@ Public Class fundtransferv1_aspx
             vbCrLf & "            {  if(radioButtons[x].id.indexOf(gridViewCtlId) != -1)" &
             vbCrLf & "                {" &
             vbCrLf & "                k=k+1;" &
+            vbCrLf & "                radioButtons[x].checked = radioButtons[x] == source;" &
             vbCrLf & "                if (radioButtons[x].checked)" &
             vbCrLf & "                    { document.getElementById('")
         writer.Write(uxlblCreditAccountNo.ClientID)
-        writer.Write("').innerHTML = gv.rows[k].cells[1].innerHTML + "" "" + gv.rows[k].cells[2].innerHTML;" & vbCrLf & "              " & vbCrLf & "                }" & vbCrLf & "            }" & vbCrLf & "        }" & vbCrLf & " " & vbCrLf & vbCrLf & vbCrLf & "     function checkvalidation ()" & vbCrLf & "     {" & vbCrLf & "       " & vbCrLf & "         if (document.getElementById('")
+        writer.Write("').innerHTML = gv.rows[k].cells[1].innerHTML + "" "" + gv.rows[k].cells[2].innerHTML;" & vbCrLf & "              " & vbCrLf & "                    }" & vbCrLf & "                }" & vbCrLf & "            }" & vbCrLf & "        }" & vbCrLf & "        }" & vbCrLf & " " & vbCrLf & vbCrLf & vbCrLf & "     function checkvalidation ()" & vbCrLf & "     {" & vbCrLf & "       " & vbCrLf & "         if (document.getElementById('")
         writer.Write(uxamount.ClientID)
-        writer.Write("').value ="""")" & vbCrLf & "         {" & vbCrLf & "             alert(""Please Enter the Account"");" & vbCrLf & "             return  false ;" & vbCrLf & "         }" & vbCrLf & "        " & vbCrLf & "     }" & vbCrLf & vbCrLf & "//         if (document.getElementById('")
+        writer.Write("').value =="""")" & vbCrLf & "         {" & vbCrLf & "             alert(""Please Enter the Account"");" & vbCrLf & "             return  false ;" & vbCrLf & "         }" & vbCrLf & "        " & vbCrLf & vbCrLf & "//         if (document.getElementById('")
         writer.Write(uxRemarks.ClientID)
         writer.Write(
             "').value ="""")" &
@@ -776,7 +777,7 @@ Public Class fundtransferv1_aspx
             vbCrLf & "//         }" &
             vbCrLf & "         if (document.getElementById('")
         writer.Write(uxAccNumberFordisplay.ClientID)
-        writer.Write("').value ="""")" & vbCrLf & "         {" & vbCrLf & "            alert(""Please Enter the Account No For Transfer Amount"");" & vbCrLf & "            return  false ;" & vbCrLf & "         }" & vbCrLf & "         else " & vbCrLf & "         {" & vbCrLf & "     " & vbCrLf & "         " & vbCrLf & "          var gridView = document.getElementById('")
+        writer.Write("').value =="""")" & vbCrLf & "         {" & vbCrLf & "            alert(""Please Enter the Account No For Transfer Amount"");" & vbCrLf & "            return  false ;" & vbCrLf & "         }" & vbCrLf & "         else " & vbCrLf & "         {" & vbCrLf & "     " & vbCrLf & "         " & vbCrLf & "          var gridView = document.getElementById('")
         writer.Write(uxCreditAccountGrid.ClientID)
         writer.Write("');" & vbCrLf & "          var Amount   = document.getElementById('")
         writer.Write(uxamount.ClientID)
@@ -811,6 +812,27 @@ Public Class fundtransferv1_aspx
             vbCrLf & " " &
             vbCrLf & "         }" &
             vbCrLf & "    " &
+            vbCrLf & "     }" &
+            vbCrLf &
+            vbCrLf & "     function CompareAmount()" &
+            vbCrLf & "     {" &
+            vbCrLf & "          var gridView = document.getElementById('")
+        writer.Write(uxCreditAccountGrid.ClientID)
+        writer.Write("');" & vbCrLf & "          var amount = parseFloat(document.getElementById('")
+        writer.Write(uxamount.ClientID)
+        writer.Write(
+            "').value);" &
+            vbCrLf & "          var radio = gridView.getElementsByTagName(""input"");" &
+            vbCrLf & "          var k = 0;" &
+            vbCrLf & "          for (var i = 0; i < radio.length; i++) {" &
+            vbCrLf & "              if (radio[i].type == 'radio') {" &
+            vbCrLf & "                  k = k + 1;" &
+            vbCrLf & "                  if (radio[i].checked && amount > parseFloat(gridView.rows[k].cells[4].innerHTML)) {" &
+            vbCrLf & "                      alert(""Insufficient balance of Account number: "" + gridView.rows[k].cells[1].innerHTML);" &
+            vbCrLf & "                      return false;" &
+            vbCrLf & "                  }" &
+            vbCrLf & "              }" &
+            vbCrLf & "          }" &
             vbCrLf & "     }" &
             vbCrLf & "    </script>" &
             vbCrLf & "    <div class=""ContainerDiv""  align=""left"" >" &

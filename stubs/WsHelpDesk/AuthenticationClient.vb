@@ -15,8 +15,10 @@ Namespace MelleLio.WsHelpDesk.Proxy
         End Function
 
         ' The user's row when login id and transaction password match; sessionId, loginInfoXml and channel
-        ' are what the real service logs, and the stand-in keeps no log.
+        ' are what the real service logs, and the stand-in keeps no log. loginInfoXml is read as the XML
+        ' document it is, so a malformed one fails the call.
         Public Function AuthenticateTranPwd(ByVal loginId As String, ByVal tranPwd As String, ByVal sessionId As String, ByVal loginInfoXml As String, ByVal channel As Integer) As DataSet
+            Xml.Linq.XElement.Parse(loginInfoXml)
             Return Use(Function(data) Found(data.Tables("User"), Function(user) user("LoginId").Equals(loginId) AndAlso user("TranPwd").Equals(tranPwd),
                                             "UserId", "LoginId", "ClientId"))
         End Function
