@@ -1,3 +1,6 @@
+Imports OpenQA.Selenium
+Imports OpenQA.Selenium.Chrome
+
 ' The Fund Transfer page's jobs, driven over HTTP as a browser does on the site that SiteFixture starts.
 ' The signed-in user's grid rows (seed data): 0 savings, 1 current, 2 savings with balance 0, 3 fixed
 ' deposit, 4 recurring deposit. Each test moves money only between accounts that no other test reads.
@@ -30,6 +33,37 @@ Public Class FundTransferPageTests
         Assert.Matches("<input[^>]*id=""ctl00_CPH_HelpDesk_uxCreditAccountGrid_ctl02_uxCrselectrdo_0""[^>]*checked=""checked""", page.Html)
         Assert.Equal(accounts(0), page.Text("uxlblCreditAccountNo"))
         Assert.Null(page.Board())
+    End Sub
+
+    ' The page's script in a browser (Debian's chromium and chromium-driver): choosing a row names it, and the
+    ' boxes' change handlers warn without changing what was typed.
+    <Fact>
+    Public Sub ScriptFollowsTheEntryInABrowser()
+        Dim options As New ChromeOptions With {.BinaryLocation = "/usr/bin/chromium"}
+        options.AddArguments("--headless", "--no-sandbox", "--disable-gpu", "--no-first-run", "--disable-background-networking", "--disable-component-update", "--disable-sync")
+        Using browser As New ChromeDriver(ChromeDriverService.CreateDefaultService("/usr/bin", "chromedriver"), options)
+            Dim box = Function(id As String) browser.FindElement(By.Id("ctl00_CPH_HelpDesk_" & id))
+            Dim alert = Function()
+                            Dim shown As IAlert = browser.SwitchTo().Alert()
+                            Dim text As String = shown.Text
+                            shown.Accept()
+                            Return text
+                        End Function
+            browser.Navigate().GoToUrl(site.Address)
+            Dim radios = browser.FindElements(By.CssSelector("input[type=radio]"))
+            radios(1).Click()
+            Assert.Equal("10113530002 Current", box("uxlblCreditAccountNo").Text)
+            Assert.False(radios(0).Selected)
+
+            box("uxToAccountNumber").SendKeys("30313520101" & Keys.Tab)
+            Assert.Equal("Please Enter the Account", alert())
+            box("uxamount").SendKeys("100" & Keys.Tab)
+            box("uxToAccountNumber").SendKeys(Keys.Backspace & "2" & Keys.Tab)
+            Assert.Equal("Please Enter the Account No For Transfer Amount", alert())
+            Assert.Equal("100", box("uxamount").GetAttribute("value"))
+            box("uxamount").SendKeys("000" & Keys.Tab)
+            Assert.Equal("Insufficient balance of Account number: 10113530002", alert())
+        End Using
     End Sub
 
     <Fact>
@@ -82,7 +116,8 @@ Public Class FundTransferPageTests
     <Fact>
     Public Sub TransferMovesTheMoney()
         Dim fromBalance As Decimal = site.Balance("10113530002"), toBalance As Decimal = site.Balance("10113520201")
-        Dim page As New PageSession(site)
+        ' The request's values go to the authentication service as XML: the query's "&" among them
+        Dim page As New PageSession(site, "?menu=7&tab=2")
         page.Post(1, "uxToAccountNumber", "10113520201", "uxamount", "250", "uxRemarks", "rent", "uxSubmit", "Submit")
         page.Post(-1, "uxLoginId", LoginId, "uxTranPwd", TranPwd, "uxSubmit", "Submit")
 

@@ -9,8 +9,9 @@ Public Class PageSession
     Private ReadOnly address As String
     Public Html As String
 
-    Public Sub New(ByVal fixture As SiteFixture)
-        address = fixture.Address
+    ' query: what follows the page's address, as a link to the page may add it
+    Public Sub New(ByVal fixture As SiteFixture, Optional ByVal query As String = "")
+        address = fixture.Address & query
         Html = client.GetStringAsync(address).Result
     End Sub
 
