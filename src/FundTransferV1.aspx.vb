@@ -44,14 +44,11 @@ Partial Class FundTransferV1
     End Sub
 
     Sub checked_changed()
-        Dim ds As New Data.DataSet
         Dim check As System.Web.UI.WebControls.RadioButton
-        Dim accID As HiddenField
         Dim i As Integer
         Dim hid As HiddenField
         For i = 0 To uxCreditAccountGrid.Rows.Count - 1
             check = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxCrselectrdo"), RadioButton)
-            accID = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("hidgridaccountId"), HiddenField)
             hid = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxFullAccountNumberHiddenInRow"), HiddenField)
             Dim hidden1 As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxAccountTypeCodeHiddenInRow"), HiddenField)
 
@@ -69,54 +66,44 @@ Partial Class FundTransferV1
 
     Public Function CheckTranPwd(ByVal UserName As String, ByVal Pwd As String) As Integer
         Dim FailureAttemptCount As Integer
-        Dim sbError As New StringBuilder
-        Dim ds As New DataSet
+
+        Dim LoginInfoXmlElement As New System.Text.StringBuilder
+        'if mac ip etc are passed then 
+        LoginInfoXmlElement.Append("<loginInfo>")
+
+        LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", "Mac", "")
+
+        'Add Node for HTTP headers also 
+        Dim ignoreList As New List(Of String)
+        ignoreList.AddRange(New String() {"ALL_RAW", "ALL_HTTP", "HTTP_ACCEPT"})
+        For iList As Integer = 0 To Request.ServerVariables.AllKeys.GetUpperBound(0)
+
+            'Ignore the elements in the ignore list else they will get repeated & XML parsing error will raise
+            If ignoreList.Contains(Request.ServerVariables.AllKeys(iList)) Then Continue For
+
+            If Not String.IsNullOrEmpty(Request.ServerVariables(iList)) Then LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", Request.ServerVariables.AllKeys(iList), System.Security.SecurityElement.Escape(Request.ServerVariables(iList)))
+        Next
+
+        'Clear the object reference to ignorelist
+        ignoreList = Nothing
+
+        LoginInfoXmlElement.Append("</loginInfo>")
+
+        Dim dst As DataSet
+        Dim auth As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
+
         Try
-
-
-            Dim LoginInfoXmlElement As New System.Text.StringBuilder
-            'if mac ip etc are passed then 
-            LoginInfoXmlElement.Append("<loginInfo>")
-
-            LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", "Mac", "")
-
-            'Add Node for HTTP headers also 
-            Dim ignoreList As New List(Of String)
-            ignoreList.AddRange(New String() {"ALL_RAW", "ALL_HTTP", "HTTP_ACCEPT"})
-            For iList As Integer = 0 To Request.ServerVariables.AllKeys.GetUpperBound(0)
-
-                'Ignore the elements in the ignore list else they will get repeated & XML parsing error will raise
-                If ignoreList.Contains(Request.ServerVariables.AllKeys(iList)) Then Continue For
-
-                If Not String.IsNullOrEmpty(Request.ServerVariables(iList)) AndAlso Not String.IsNullOrEmpty(Request.ServerVariables(iList)) Then LoginInfoXmlElement.AppendFormat("<{0}>{1}</{0}>", Request.ServerVariables.AllKeys(iList), System.Security.SecurityElement.Escape(Request.ServerVariables(iList)))
-            Next
-
-            'Clear the object reference to ignorelist
-            ignoreList = Nothing
-
-            LoginInfoXmlElement.Append("</loginInfo>")
-
-            Dim AuthTable As New DataTable("AuthTable")
-
-            Dim dst As New DataSet
-            Dim auth As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
-
-            Try
-                dst = auth.AuthenticateTranPwd(UserName.Trim, Pwd.Trim, Session.SessionID, LoginInfoXmlElement.ToString, 1)
-            Finally
-                auth.Close()
-            End Try
-            If dst.Tables(0).Rows.Count > 0 Then
-                FailureAttemptCount = 1
-            End If
-        Catch ex As Exception
-            Throw
+            dst = auth.AuthenticateTranPwd(UserName.Trim, Pwd.Trim, Session.SessionID, LoginInfoXmlElement.ToString, 1)
+        Finally
+            auth.Close()
         End Try
+        If dst.Tables(0).Rows.Count > 0 Then
+            FailureAttemptCount = 1
+        End If
         Return FailureAttemptCount
     End Function
 
     Protected Sub uxSubmit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxSubmit.Click
-        Dim clientAuth As MelleLio.WsHelpDesk.Proxy.AuthenticationClient = Nothing
         Dim FundTransferClient As MelleLio.WsHelpDesk.Proxy.FundTransferClient = Nothing
         Try
             'From account as of now allowed types of account
@@ -132,7 +119,6 @@ Partial Class FundTransferV1
                 'Change the entry mode
                 uxEntryModeHidden.Value = eEntryMode.Credential
             Else
-                clientAuth = New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
                 If (Int32.Parse(uxAccountTypeCodeHidden.Value) <> 1352) AndAlso (Int32.Parse(uxAccountTypeCodeHidden.Value) <> 1353) Then
                     Throw New ApplicationException("Invalid type of account (From Account).")
                 End If
@@ -157,10 +143,6 @@ Partial Class FundTransferV1
             If FundTransferClient IsNot Nothing Then
                 FundTransferClient.Close()
             End If
-
-            If clientAuth IsNot Nothing Then
-                clientAuth.Close()
-            End If
         End Try
     End Sub
 
@@ -175,7 +157,7 @@ Partial Class FundTransferV1
         uxTranPwd.Text = ""
         uxEntryPanel.Visible = True
         uxCredentialPanel.Visible = False
-        uxEntryModeHidden.Value = "1"
+        uxEntryModeHidden.Value = eEntryMode.Entry
 
     End Sub
     Sub BindAccountGrid()
@@ -215,18 +197,17 @@ Partial Class FundTransferV1
                 If (check.Checked) Then
                     Dim hidgridaccountId As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("hidgridaccountId"), HiddenField)
                     mem_adc = New MelleLio.WsHelpDesk.Proxy.ClientClient
-                    ds = New Data.DataSet
                     Try
                         ds = mem_adc.GetAccountDetails(SelectedAccountOrgElementId, hidgridaccountId.Value)
                     Finally
                         mem_adc.Close()
                     End Try
-                    Dim acctype As Integer = ds.Tables(0).Rows(0)("AccountTypeCode").ToString()
+                    Dim acctype As Integer = ds.Tables(0).Rows(0)("AccountTypeCode")
                     If (acctype = 75) Then
                         Show("You cannot perform fund transfer for Fixed Desposit type account.")
                         value_rtn = False
                     End If
-                    If (Decimal.Parse(uxCreditAccountGrid.Rows(i).Cells(4).Text) = Decimal.Parse(0.0)) Then
+                    If (Decimal.Parse(uxCreditAccountGrid.Rows(i).Cells(4).Text) = 0) Then
                         Show("Insufficient balance of Account number: " & uxCreditAccountGrid.Rows(i).Cells(1).Text)
                         value_rtn = False
                     End If
