@@ -46,15 +46,15 @@ Partial Class FundTransferV1
     Sub checked_changed()
         Dim check As System.Web.UI.WebControls.RadioButton
         Dim i As Integer
-        Dim hid As HiddenField
+        Dim fullAccountNumberInRow As HiddenField
         For i = 0 To uxCreditAccountGrid.Rows.Count - 1
             check = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxCrselectrdo"), RadioButton)
-            hid = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxFullAccountNumberHiddenInRow"), HiddenField)
-            Dim hidden1 As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxAccountTypeCodeHiddenInRow"), HiddenField)
+            fullAccountNumberInRow = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxFullAccountNumberHiddenInRow"), HiddenField)
+            Dim accountTypeCodeInRow As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxAccountTypeCodeHiddenInRow"), HiddenField)
 
             If check.Checked Then
-                uxFullAccountNumberHidden.Value = hid.Value
-                uxAccountTypeCodeHidden.Value = hidden1.Value
+                uxFullAccountNumberHidden.Value = fullAccountNumberInRow.Value
+                uxAccountTypeCodeHidden.Value = accountTypeCodeInRow.Value
 
             End If
         Next
@@ -65,7 +65,7 @@ Partial Class FundTransferV1
     End Sub
 
     Public Function CheckTranPwd(ByVal UserName As String, ByVal Pwd As String) As Integer
-        Dim FailureAttemptCount As Integer
+        Dim ReturnCode As Integer
 
         Dim LoginInfoXmlElement As New System.Text.StringBuilder
         'if mac ip etc are passed then 
@@ -98,9 +98,9 @@ Partial Class FundTransferV1
             auth.Close()
         End Try
         If dst.Tables(0).Rows.Count > 0 Then
-            FailureAttemptCount = 1
+            ReturnCode = 1
         End If
-        Return FailureAttemptCount
+        Return ReturnCode
     End Function
 
     Protected Sub uxSubmit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxSubmit.Click
@@ -180,15 +180,15 @@ Partial Class FundTransferV1
             check.Checked = True
             uxlblCreditAccountNo.Text = dtCreditAccountNumber.Tables("Account").Rows(0)(2).ToString()
         End If
-        Dim a_type As Data.DataSet = Session("HelpDesk_AccountList")
+        Dim accountList As Data.DataSet = Session("HelpDesk_AccountList")
 
-        dvAccountList = New Data.DataView(a_type.Tables("Account"))
+        dvAccountList = New Data.DataView(accountList.Tables("Account"))
         dvAccountList.RowFilter = String.Format("accounttypecode <>{0}  ", 75)
 
     End Sub
     Public Function validation() As Boolean
         Try
-            Dim mem_adc As MelleLio.WsHelpDesk.Proxy.ClientClient
+            Dim client As MelleLio.WsHelpDesk.Proxy.ClientClient
             Dim ds As Data.DataSet
             Dim value_rtn As Boolean = True
             Dim check As System.Web.UI.WebControls.RadioButton
@@ -196,11 +196,11 @@ Partial Class FundTransferV1
                 check = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("uxCrselectrdo"), RadioButton)
                 If (check.Checked) Then
                     Dim hidgridaccountId As HiddenField = CType(uxCreditAccountGrid.Rows(i).Cells(0).FindControl("hidgridaccountId"), HiddenField)
-                    mem_adc = New MelleLio.WsHelpDesk.Proxy.ClientClient
+                    client = New MelleLio.WsHelpDesk.Proxy.ClientClient
                     Try
-                        ds = mem_adc.GetAccountDetails(SelectedAccountOrgElementId, hidgridaccountId.Value)
+                        ds = client.GetAccountDetails(SelectedAccountOrgElementId, hidgridaccountId.Value)
                     Finally
-                        mem_adc.Close()
+                        client.Close()
                     End Try
                     Dim acctype As Integer = ds.Tables(0).Rows(0)("AccountTypeCode")
                     If (acctype = 75) Then
