@@ -2,7 +2,6 @@ Option Strict On
 Option Explicit On
 
 Imports System.Globalization
-Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 
@@ -11,7 +10,7 @@ Public Class fundtransferv1_aspx
     Inherits Global.FundTransferV1
 
     Private Shared initialized As Boolean
-    Private Shared fileDependencies As Object
+    Private Shared Shadows fileDependencies As Object
 
     Public Sub New()
         Me.AppRelativeVirtualPath = "~/FundTransferV1.aspx"
@@ -60,7 +59,6 @@ Public Class fundtransferv1_aspx
 
     Public Sub AccountIdHidden_DataBinding(sender As Object, e As EventArgs)
         Dim hidden As HiddenField = DirectCast(sender, HiddenField)
-        Dim container As IDataItemContainer = DirectCast(hidden.BindingContainer, IDataItemContainer)
         hidden.Value = Convert.ToString(Me.Eval("AccountId"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -74,7 +72,6 @@ Public Class fundtransferv1_aspx
 
     Public Sub FullAccountNumberHiddenInRow_DataBinding(sender As Object, e As EventArgs)
         Dim hidden As HiddenField = DirectCast(sender, HiddenField)
-        Dim container As IDataItemContainer = DirectCast(hidden.BindingContainer, IDataItemContainer)
         hidden.Value = Convert.ToString(Me.Eval("FullAccountNumber"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -88,7 +85,6 @@ Public Class fundtransferv1_aspx
 
     Public Sub AccountTypeCodeHiddenInRow_DataBinding(sender As Object, e As EventArgs)
         Dim hidden As HiddenField = DirectCast(sender, HiddenField)
-        Dim container As IDataItemContainer = DirectCast(hidden.BindingContainer, IDataItemContainer)
         hidden.Value = Convert.ToString(Me.Eval("AccountTypeCode"), CultureInfo.CurrentCulture)
     End Sub
 
@@ -729,9 +725,8 @@ Public Class fundtransferv1_aspx
     End Function
 
     Private Sub BuildContent(container As Control)
-        Dim entryPanel As Panel = BuildEntryPanel()
         Dim parser As IParserAccessor = container
-        parser.AddParsedSubObject(entryPanel)
+        parser.AddParsedSubObject(BuildEntryPanel())
         parser.AddParsedSubObject(BuildCredentialPanel())
         parser.AddParsedSubObject(BuildAccNumberFordisplay())
         parser.AddParsedSubObject(BuildGo())
@@ -891,9 +886,5 @@ Public Class fundtransferv1_aspx
     Public Overrides Function GetTypeHashCode() As Integer
         Return 1330066983
     End Function
-
-    Public Overrides Sub ProcessRequest(context As HttpContext)
-        MyBase.ProcessRequest(context)
-    End Sub
 End Class
 End Namespace
