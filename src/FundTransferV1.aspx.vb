@@ -2,7 +2,6 @@ Imports Pelravia.UserControls.MessageBox
 Imports Pelravia.WebLibrary
 Imports Pelravia.WebLibrary.PageHelper
 Imports Pelravia.Bank.SessionHelper
-Imports System.Text
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports MelleLio.WsHelpDesk.Proxy
