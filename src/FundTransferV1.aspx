@@ -48,7 +48,7 @@ Theme="bank_theme1" Title="Untitled Page" %>
 //            alert("Please Enter the Remarks");
 //            return false
 //         }
-         if (document.getElementById('<%=uxAccNumberFordisplay.ClientID%>').value =="")
+         if (document.getElementById('<%=uxToAccountNumber.ClientID%>').value =="")
          {
             alert("Please Enter the Account No For Transfer Amount");
             return  false ;

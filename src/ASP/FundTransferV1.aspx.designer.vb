@@ -771,7 +771,7 @@ Public Class fundtransferv1_aspx
             vbCrLf & "//            return false" &
             vbCrLf & "//         }" &
             vbCrLf & "         if (document.getElementById('")
-        writer.Write(uxAccNumberFordisplay.ClientID)
+        writer.Write(uxToAccountNumber.ClientID)
         writer.Write("').value =="""")" & vbCrLf & "         {" & vbCrLf & "            alert(""Please Enter the Account No For Transfer Amount"");" & vbCrLf & "            return  false ;" & vbCrLf & "         }" & vbCrLf & "         else " & vbCrLf & "         {" & vbCrLf & "     " & vbCrLf & "         " & vbCrLf & "          var gridView = document.getElementById('")
         writer.Write(uxCreditAccountGrid.ClientID)
         writer.Write("');" & vbCrLf & "          var Amount   = document.getElementById('")

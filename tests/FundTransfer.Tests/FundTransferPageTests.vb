@@ -59,6 +59,8 @@ Public Class FundTransferPageTests
             Assert.Equal("Please Enter the Account", alert())
             box("uxamount").SendKeys("100" & Keys.Tab)
             box("uxToAccountNumber").SendKeys(Keys.Backspace & "2" & Keys.Tab)
+            Assert.Throws(Of NoAlertPresentException)(Function() browser.SwitchTo().Alert())
+            box("uxToAccountNumber").Clear()
             Assert.Equal("Please Enter the Account No For Transfer Amount", alert())
             Assert.Equal("100", box("uxamount").GetAttribute("value"))
             box("uxamount").SendKeys("000" & Keys.Tab)
