@@ -159,17 +159,19 @@ Partial Class FundTransferV1
         uxEntryModeHidden.Value = eEntryMode.Entry
 
     End Sub
-    Sub BindAccountGrid()
+    Function GetCreditAccounts() As Data.DataSet
         Dim authclient As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
-
-        Dim dtCreditAccountNumber As Data.DataSet
-        Dim dvAccountList As Data.DataView
-
         Try
-            dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
+            Return authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
         Finally
             authclient.Close()
         End Try
+    End Function
+    Sub BindAccountGrid()
+        Dim dtCreditAccountNumber As Data.DataSet
+        Dim dvAccountList As Data.DataView
+
+        dtCreditAccountNumber = GetCreditAccounts()
         uxCreditAccountGrid.DataSource = dtCreditAccountNumber.Tables("Account")
         uxCreditAccountGrid.DataBind()
 
@@ -263,13 +265,8 @@ Partial Class FundTransferV1
     End Sub
     Protected Sub uxCreditAccountGrid_Pageindexchanging(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewPageEventArgs) Handles uxCreditAccountGrid.PageIndexChanging
         uxCreditAccountGrid.PageIndex = e.NewPageIndex
-        Dim authclient As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
         Dim dtCreditAccountNumber As Data.DataSet
-        Try
-            dtCreditAccountNumber = authclient.GetHdAccountsAndMenus(Pelravia.Bank.SessionHelper.User.UserId, Session("ParentLoginId"))
-        Finally
-            authclient.Close()
-        End Try
+        dtCreditAccountNumber = GetCreditAccounts()
         uxCreditAccountGrid.DataSource = dtCreditAccountNumber.Tables("Account")
         uxCreditAccountGrid.DataBind()
 
